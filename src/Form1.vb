@@ -211,6 +211,7 @@ Public Class Form1
         pZ.StartInfo.WorkingDirectory = Path.GetDirectoryName(PathZ)
         pZ.StartInfo.FileName = PathZ
         pZ.Start()
+        t.Enabled = True
 
         Button1.Enabled = False
         Button2.Enabled = True
