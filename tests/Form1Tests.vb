@@ -7,6 +7,7 @@ Public Class Form1Tests
                                           "5" & vbTab & "Soporte" & vbTab & "(Ext. 9)" & vbTab & "5592",
                                           "6" & vbTab & "Administracion" & vbTab & "(Ext. 0)" & vbTab & "5502"}
 
+    Private ReadOnly Escolta As New TcpListener(IPAddress.Loopback, 5552)
     Private ReadOnly Acceso As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup) & "\conexion.lnk"
 
     Private Function Filas(ByVal f As ConectorZ.Form1) As String()
@@ -37,7 +38,16 @@ Public Class Form1Tests
         End Try
     End Function
 
-    Private Sub Cierra(ByVal f As ConectorZ.Form1, ByVal Escolta As TcpListener)
+    ''' <summary>
+    ''' Conectar clicked, and the session that reaches the test's own listener on Pedro's port.
+    ''' </summary>
+    Private Function Conecta(ByVal f As ConectorZ.Form1) As TcpClient
+        Escolta.Start()
+        f.Button1.PerformClick()
+        Return Acepta(Escolta)
+    End Function
+
+    Private Sub Cierra(ByVal f As ConectorZ.Form1)
         f.Close()
         Escolta.Stop()
         Assert.True(SinSesion())
@@ -86,19 +96,16 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ConectarArrancaLaSesionHaciaElOperador()
-        Dim Escolta As New TcpListener(IPAddress.Loopback, 5552)
-        Escolta.Start()
         Dim f As ConectorZ.Form1 = AbreForm1()
         Try
-            f.Button1.PerformClick()
-            Using Sesion As TcpClient = Acepta(Escolta)
+            Using Sesion As TcpClient = Conecta(f)
                 Assert.True(File.Exists(PathZ))
                 Assert.Equal({"[Connection]", "IP=desarrollo.pelmenex.example", "Port=5552"}, File.ReadAllLines(PathZini))
                 Assert.False(f.Button1.Enabled)
                 Assert.True(f.Button2.Enabled)
             End Using
         Finally
-            Cierra(f, Escolta)
+            Cierra(f)
         End Try
     End Sub
 
@@ -117,12 +124,9 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub TickReconectaODesconecta()
-        Dim Escolta As New TcpListener(IPAddress.Loopback, 5552)
-        Escolta.Start()
         Dim f As ConectorZ.Form1 = AbreForm1()
         Try
-            f.Button1.PerformClick()
-            Dim Sesion As TcpClient = Acepta(Escolta)
+            Dim Sesion As TcpClient = Conecta(f)
             f.chkRCnn.Checked = True
 
             ' While winvnc runs, a tick changes nothing.
@@ -146,18 +150,15 @@ Public Class Form1Tests
             Assert.False(f.Button2.Enabled)
             Assert.False(File.Exists(PathZ))
         Finally
-            Cierra(f, Escolta)
+            Cierra(f)
         End Try
     End Sub
 
     <Fact>
     Public Sub CerrarTerminaLaSesion()
-        Dim Escolta As New TcpListener(IPAddress.Loopback, 5552)
-        Escolta.Start()
         Dim f As ConectorZ.Form1 = AbreForm1()
         Try
-            f.Button1.PerformClick()
-            Using Sesion As TcpClient = Acepta(Escolta)
+            Using Sesion As TcpClient = Conecta(f)
                 f.Close()
                 Sesion.ReceiveTimeout = 20000
                 Assert.Equal(0, Sesion.GetStream().Read(New Byte(0) {}, 0, 1))
@@ -166,7 +167,7 @@ Public Class Form1Tests
             Assert.True(f.Button1.Enabled)
             Assert.False(f.Button2.Enabled)
         Finally
-            Cierra(f, Escolta)
+            Cierra(f)
         End Try
     End Sub
 
@@ -196,7 +197,6 @@ Public Class Form1Tests
     Public Sub ArrancarConOperadorConectaYBorraElAcceso()
         Dim Carpeta As String = CarpetaNueva()
         File.WriteAllText(Acceso, "")
-        Dim Escolta As New TcpListener(IPAddress.Loopback, 5552)
         Escolta.Start()
         Dim Programa As Process = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ConectorZ.exe"), "-a:Pedro") With {.UseShellExecute = False, .WorkingDirectory = Carpeta})
         Try
