@@ -11,9 +11,10 @@ Module Program
             If Linia.StartsWith("[") Then
                 Seccion = Linia.ToUpper()
             ElseIf Seccion = "[CONNECTION]" AndAlso Linia.Contains("=") Then
+                Dim Valor As String = Linia.Substring(Linia.IndexOf("=") + 1).Trim()
                 Select Case Linia.Split("="c)(0).Trim().ToUpper()
-                    Case "IP" : IP = Linia.Substring(Linia.IndexOf("=") + 1).Trim()
-                    Case "PORT" : Port = Linia.Substring(Linia.IndexOf("=") + 1).Trim()
+                    Case "IP" : IP = Valor
+                    Case "PORT" : Port = Valor
                 End Select
             End If
         Next
