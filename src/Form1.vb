@@ -96,6 +96,7 @@ Public Class Form1
                     dt.Rows.Add(line.Split(vbTab))
                 Next
             Catch ex As Exception
+                serveis = ""
                 dt.Rows.Add("1", "Marta", "(Ext. 7)", "5572")
                 dt.Rows.Add("2", "Pedro", "(Ext. 5)", "5552")
                 dt.Rows.Add("3", "Lucia", "(Ext. 4)", "5542")
