@@ -84,8 +84,7 @@ Public Class Form1
 
         Dim serveis As String = ""
         Using master As New ControlgFruit.srvControlgFruit
-            Dim url As String = "http://desarrollo.pelmenex.example:10080/SrvControlgFruit.svc"
-            master.Url = url
+            master.Url = "http://desarrollo.pelmenex.example:10080/SrvControlgFruit.svc"
 
             master.Timeout = 25000
 
