@@ -326,7 +326,7 @@ Public Class Form1
     ''' in low power, and 2 turns it off.
     ''' </summary>
     Private Function SetMonitorState(ByVal state As MonitorState)
-        Return SendMessage(FindWindow(Nothing, Nothing).ToInt32, WM_SYSCOMMAND, SC_MONITORPOWER, state)
+        Return SendMessage(FindWindow(Nothing, Nothing), WM_SYSCOMMAND, SC_MONITORPOWER, state)
     End Function
 
 End Class
